@@ -10,7 +10,7 @@ Public Class ConfigSection
     ''' <summary>
     ''' An absent field reads as "", the same as an empty value.
     ''' </summary>
-    Default Public ReadOnly Property Field(ByVal Name As String) As String
+    Default Public ReadOnly Property Item(ByVal Name As String) As String
         Get
             If _fields.ContainsKey(Name) Then
                 Return CStr(_fields(Name))

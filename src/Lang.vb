@@ -5,7 +5,7 @@ Public Class Lang
     Public _words As New Hashtable
     Public Name As String = ""
 
-    Default Public ReadOnly Property Word(ByVal key As String) As String
+    Default Public ReadOnly Property Item(ByVal key As String) As String
         Get
             ' Missing keys come back wrapped in hashes, e.g. "Save" gives "#Save#".
             Return If(Me._words.ContainsKey(key), Me._words(key), "#" & key & "#")
