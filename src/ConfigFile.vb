@@ -33,6 +33,8 @@ Public Class ConfigFile
         Dim sFieldName As String
         ' Append is off, so the file is replaced rather than extended.
         Dim fs As New StreamWriter(_filename, False)
+        ' Read splits on CR, so lines end with CR LF whatever the platform.
+        fs.NewLine = ControlChars.CrLf
 
         sFieldName = ""
         Dim conf As ConfigSection

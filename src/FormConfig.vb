@@ -280,10 +280,9 @@ Public Class FormConfig
 		If _config_app.Key = "" Then _config_app.Key = _config_app.Name
 
 		_config_app.Fields.Item("path") = txtDirSoft.Text.Trim
-		' Index 0 is taken as the link by name and 1 as the link by id, as in checkLinkType. The
-		' item order of cbLinkTypes must match.
-		If cbLinkTypes.SelectedIndex = 0 Then _config_app.Fields.Item("link_type") = "name"
-		If cbLinkTypes.SelectedIndex = 1 Then _config_app.Fields.Item("link_type") = "id"
+		' The picked item's text tells the link by name from the link by id, as in checkLinkType.
+		If cbLinkTypes.Text = _link_type.Item("name") Then _config_app.Fields.Item("link_type") = "name"
+		If cbLinkTypes.Text = _link_type.Item("id") Then _config_app.Fields.Item("link_type") = "id"
 
 		' Sections are keyed by Name. For a new section, an existing entry of the same name is
 		' replaced. For a rename, the old key is removed before the new one is added.
@@ -880,7 +879,7 @@ Public Class FormConfig
 
 		If _config_app Is Nothing Then Exit Sub
 
-		If cbLinkTypes.SelectedIndex = 0 Then
+		If cbLinkTypes.Text = _link_type.Item("name") Then
 			txtDossier.BackColor = SystemColors.Control
 			If _config_app.Item("name") = "" Then
 				txtNom.BackColor = Color.Red
@@ -892,7 +891,7 @@ Public Class FormConfig
 			Else
 				txtPrenom.BackColor = Color.White
 			End If
-		ElseIf cbLinkTypes.SelectedIndex = 1 Then
+		ElseIf cbLinkTypes.Text = _link_type.Item("id") Then
 			If _config_app.Item("number") = "" Then
 				txtDossier.BackColor = Color.Red
 			Else
