@@ -35,12 +35,13 @@ Module ModuleMain
     ''' </summary>
     Public Sub LoadSettings()
         ModuleRegistry.Read()
+        Dim programFolder As String = AppDomain.CurrentDomain.BaseDirectory
 
-        Config = New ConfigFile(Path.Combine(Application.StartupPath, "config.ini"))
+        Config = New ConfigFile(Path.Combine(programFolder, "config.ini"))
         Config.Read()
 
         Langs = New Hashtable
-        Dim folder As String = Path.Combine(Application.StartupPath, "lang")
+        Dim folder As String = Path.Combine(programFolder, "lang")
         If Directory.Exists(folder) Then
             For Each file As String In Directory.GetFiles(folder, "*.txt")
                 Dim l As New Lang(file)
@@ -48,7 +49,7 @@ Module ModuleMain
             Next
         End If
 
-        Dim apps As New ConfigFile(Path.Combine(Application.StartupPath, "quickvision.ini"))
+        Dim apps As New ConfigFile(Path.Combine(programFolder, "quickvision.ini"))
         apps.Read()
         QuickVisionApps = apps.Fields
     End Sub

@@ -1,0 +1,88 @@
+Imports System.IO
+Imports Microsoft.Win32
+
+Public Class SettingsTests
+
+    Private Shared Function RunValue() As Object
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            Return key.GetValue("O-link")
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub GeneralTabShowsAndStoresTheSettings()
+        ModuleRegistry.AutoStart = False
+        ModuleRegistry.TopMost = True
+        ModuleRegistry.SoftGestion = ""
+        ModuleRegistry.SoftImage = ""
+        ModuleRegistry.Lang = "francais"
+        ModuleRegistry.Write()
+
+        Using frm As FormConfig = OpenConfig()
+            Assert.False(frm.chkAutostart.Checked)
+            Assert.True(frm.chkTopmost.Checked)
+            Assert.Equal("Francais", frm.cbLangs.SelectedItem)
+        End Using
+
+        Config.Sections.Add("Gestio", New ConfigSection("Gestio"))
+        Using frm As New FormConfig
+            frm.Show()
+            Application.DoEvents()
+            frm.chkAutostart.Checked = True
+            frm.chkTopmost.Checked = False
+            frm.cbSoftImages.SelectedItem = "QuickVision"
+            frm.cbSoftGestion.SelectedIndex = 1
+            frm.btValid.PerformClick()
+        End Using
+        ModuleRegistry.Read()
+        Assert.True(ModuleRegistry.AutoStart)
+        Assert.False(ModuleRegistry.TopMost)
+        Assert.Equal("Gestio", ModuleRegistry.SoftGestion)
+        Assert.Equal("QuickVision", ModuleRegistry.SoftImage)
+        Assert.Equal(Application.ExecutablePath, RunValue())
+
+        Using frm As FormConfig = OpenConfig()
+            frm.chkAutostart.Checked = False
+            frm.btCancel.PerformClick()
+        End Using
+        ModuleRegistry.Read()
+        Assert.True(ModuleRegistry.AutoStart)
+
+        ModuleRegistry.AutoStart = False
+        ModuleRegistry.Write()
+        Assert.Null(RunValue())
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingALanguageRelabelsTheWindowAndIsStored()
+        ModuleRegistry.Lang = "francais"
+        ModuleRegistry.Write()
+        Using frm As FormConfig = OpenConfig()
+            Assert.Equal("Ajouter", frm.btAjouter.Text)
+            frm.cbLangs.SelectedItem = "English"
+            Assert.Equal("Add", frm.btAjouter.Text)
+            Assert.Equal("General", frm.TabPage1.Text)
+            frm.btValid.PerformClick()
+        End Using
+        ModuleRegistry.Read()
+        Assert.Equal("english", ModuleRegistry.Lang)
+        ModuleRegistry.Lang = "francais"
+        ModuleRegistry.Write()
+    End Sub
+
+    <Fact>
+    Public Sub LangReadsKeyTextLines()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "deutsch.txt")
+        IO.File.WriteAllText(file, "url:http://x" & vbCrLf & "save:Sichern" & vbCrLf & ":skip" & vbCrLf & "save:Speichern" & vbCrLf)
+        Dim l As New Lang(file)
+        Assert.Equal("deutsch", l.Name)
+        Assert.Equal("http://x", l("url"))
+        Assert.Equal("Speichern", l("save"))
+        Assert.Equal("#cancel#", l("cancel"))
+
+        Dim missing As New Lang(Path.Combine(Path.GetTempPath(), "none", "absent.txt"))
+        Assert.Equal("", missing.Name)
+        Assert.Equal("#save#", missing("save"))
+    End Sub
+
+End Class
