@@ -33,7 +33,6 @@ Public Class ConfigTests
             frm.txtDirSoft.Text = "C:\Gestio.exe"
 
             frm.cbLinkTypes.SelectedItem = Language("link_type_id")
-            Assert.Equal("dbg", String.Join(",", frm.cbLinkTypes.Items.Cast(Of Object)) & frm.cbLinkTypes.SelectedIndex)
             frm.btEnreg.PerformClick()
             Assert.Equal("id", Config.Sections("Gestio")("link_type"))
             Assert.Equal(Color.Red, frm.txtDossier.BackColor)
