@@ -1,6 +1,3 @@
-Option Strict On
-Option Explicit On
-
 Namespace My.Resources
 
     '''<summary>
@@ -14,8 +11,6 @@ Namespace My.Resources
 
         Private resourceMan As Global.System.Resources.ResourceManager
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
@@ -27,33 +22,23 @@ Namespace My.Resources
             End Get
         End Property
 
-        <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
-        Friend Property Culture() As Global.System.Globalization.CultureInfo
-            Get
-                Return resourceCulture
-            End Get
-            Set(ByVal value As Global.System.Globalization.CultureInfo)
-                resourceCulture = value
-            End Set
-        End Property
-
         Friend ReadOnly Property _error() As System.Drawing.Bitmap
             Get
-                Dim obj As Object = ResourceManager.GetObject("error", resourceCulture)
+                Dim obj As Object = ResourceManager.GetObject("error")
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property Olink() As System.Drawing.Icon
             Get
-                Dim obj As Object = ResourceManager.GetObject("Olink", resourceCulture)
+                Dim obj As Object = ResourceManager.GetObject("Olink")
                 Return CType(obj, System.Drawing.Icon)
             End Get
         End Property
 
         Friend ReadOnly Property souris() As System.Drawing.Bitmap
             Get
-                Dim obj As Object = ResourceManager.GetObject("souris", resourceCulture)
+                Dim obj As Object = ResourceManager.GetObject("souris")
                 Return CType(obj, System.Drawing.Bitmap)
             End Get
         End Property
