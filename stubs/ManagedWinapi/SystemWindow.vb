@@ -86,8 +86,9 @@ Namespace ManagedWinapi.Windows
             Get
                 Dim result As New List(Of SystemWindow)
                 For Each child As IntPtr In Children(_hwnd)
-                    result.Add(New SystemWindow(child))
-                    result.AddRange(New SystemWindow(child).AllDescendantWindows)
+                    Dim window As New SystemWindow(child)
+                    result.Add(window)
+                    result.AddRange(window.AllDescendantWindows)
                 Next
                 Return result.ToArray()
             End Get
