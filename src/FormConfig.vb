@@ -305,6 +305,8 @@ Public Class FormConfig
 			End If
 
 		End If
+		' The next Save tells an update from a rename by this name.
+		_original_name = _config_app.Name
 
 		Config.Write()
 

@@ -71,6 +71,30 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub RenamingASavedApplicationTwiceKeepsOneEntry()
+        Dim file As String = Path.GetTempFileName()
+        Using frm As FormConfig = OpenConfig()
+            Config = New ConfigFile(file)
+            frm.TabControl1.SelectedIndex = 1
+            frm.btAjouter.PerformClick()
+            frm.txtNomSoft.Text = "Gestio"
+            frm.txtDirSoft.Text = "C:\Gestio.exe"
+            frm.btEnreg.PerformClick()
+            frm.txtNomSoft.Text = "Cabinet"
+            frm.btEnreg.PerformClick()
+            frm.txtNomSoft.Text = "Cabinet 2"
+            frm.btEnreg.PerformClick()
+
+            Assert.Equal({"Cabinet 2"}, Config.Sections.Keys.Cast(Of String))
+            Assert.Equal("Cabinet 2", frm.lstUserApplications.Items.Cast(Of ListViewItem).Single().Text)
+            Assert.Equal({"Cabinet 2"}, frm.cbSoftGestion.Items.Cast(Of ConfigSection).Skip(1).Select(Function(c) c.Name))
+        End Using
+        Dim read As New ConfigFile(file)
+        read.Read()
+        Assert.Equal({"Cabinet 2"}, read.Sections.Keys.Cast(Of String))
+    End Sub
+
+    <Fact>
     Public Sub LangReadsKeyTextLines()
         Dim file As String = Path.Combine(Path.GetTempPath(), "deutsch.txt")
         IO.File.WriteAllText(file, "url:http://x" & vbCrLf & "save:Sichern" & vbCrLf & ":skip" & vbCrLf & "save:Speichern" & vbCrLf)
