@@ -33,7 +33,7 @@ Public Class ConfigFile
         Dim sFieldName As String
         ' Append is off, so the file is replaced rather than extended.
         Dim fs As New StreamWriter(_filename, False)
-        ' Read splits on CR, so lines end with CR LF whatever the platform.
+        ' Lines end with CR LF whatever the platform, as on Windows.
         fs.NewLine = ControlChars.CrLf
 
         sFieldName = ""
@@ -84,8 +84,8 @@ Public Class ConfigFile
         Dim fs As New StreamReader(_filename, True)
         Dim str As String = fs.ReadToEnd().Trim
         fs.Close()
-        ' Splits on CR alone. The LF of a CRLF ending starts the next piece, and Trim removes it.
-        Dim aStr() As String = str.Split(ChrW(13))
+        ' Lines may end with CR LF, LF or CR. The empty pieces between a CR and its LF are skipped.
+        Dim aStr() As String = str.Split(ChrW(13), ChrW(10))
         Dim sTmp As String = Nothing
         Dim conf As ConfigSection = Nothing
         Dim sKey As String

@@ -276,16 +276,17 @@ Public Class FormConfig
 
 		'Avant sauvegarde
 		_config_app.Name = txtNomSoft.Text.Trim
-		' Key follows Name only for a new section. A renamed section keeps its first Key.
-		If _config_app.Key = "" Then _config_app.Key = _config_app.Name
+		' Key follows Name, also on a rename, since the file keeps only the Name and the General
+		' tab selects and stores the management application by its Key.
+		_config_app.Key = _config_app.Name
 
 		_config_app.Fields.Item("path") = txtDirSoft.Text.Trim
 		' The picked item's text tells the link by name from the link by id, as in checkLinkType.
 		If cbLinkTypes.Text = _link_type.Item("name") Then _config_app.Fields.Item("link_type") = "name"
 		If cbLinkTypes.Text = _link_type.Item("id") Then _config_app.Fields.Item("link_type") = "id"
 
-		' Sections are keyed by Name. For a new section, an existing entry of the same name is
-		' replaced. For a rename, the old key is removed before the new one is added.
+		' Sections are keyed by Name. An existing entry of the same name is replaced. For a rename,
+		' the old key is removed first.
 		If _original_name = "" Then
 			'Nouvelle data !
 			If Config.Sections.ContainsKey(_config_app.Name) Then
@@ -301,7 +302,7 @@ Public Class FormConfig
 			Else
 				'Renommage de l'application existante
 				Config.Sections.Remove(_original_name)
-				Config.Sections.Add(_config_app.Name, _config_app)
+				Config.Sections.Item(_config_app.Name) = _config_app
 			End If
 
 		End If
@@ -506,6 +507,8 @@ Public Class FormConfig
 		'Déplacement du curseur
 		If PictureBox1.Enabled = False Then Exit Sub
 		_pict_mouse_down = True
+		' Each drag starts with no captured window.
+		_window = New ManagedWinapi.Windows.SystemWindow(CType(0, IntPtr))
 
 		PictureBox1.Cursor = System.Windows.Forms.Cursors.Cross
 
@@ -559,7 +562,8 @@ Public Class FormConfig
 		If PictureBox1.Enabled = False Then Exit Sub
 
 		_pict_mouse_down = False
-		' Nothing is stored unless a window was hovered, since _window starts with handle 0.
+		' Nothing is stored unless a window was hovered during this drag, since MouseDown sets
+		' _window to handle 0.
 		If CType(_window.HWnd, Long) > 0 Then
 			PictureBox1.Cursor = System.Windows.Forms.Cursors.Default
 
@@ -639,6 +643,7 @@ Public Class FormConfig
 		frm.Text = _test_tilte
 		frm.Label1.Text = message
 		frm.ShowDialog()
+		frm.Dispose()
 
 	End Sub
 
@@ -695,12 +700,17 @@ Public Class FormConfig
 				If _config_app.Fields.Item("process") = "" Then
 					_config_app.Fields.Item("process") = ChildWindow.Process.ProcessName
 				End If
-				If ChildWindow.Process.MainModule Is Nothing = False Then '2010-0924+
-					If txtDirSoft.Text = "" Then txtDirSoft.Text = ChildWindow.Process.MainModule.FileName
-					If txtNomSoft.Text = "" = True Then _
-						txtNomSoft.Text = Trim(ChildWindow.Process.MainModule.FileVersionInfo.ProductName & " - " & _
-						ChildWindow.Process.MainModule.FileVersionInfo.ProductVersion)
-				End If
+				' The modules of an elevated process, or of one of another bitness, can't be read. The path
+				' and the software name then stay as they are.
+				Try
+					If ChildWindow.Process.MainModule Is Nothing = False Then '2010-0924+
+						If txtDirSoft.Text = "" Then txtDirSoft.Text = ChildWindow.Process.MainModule.FileName
+						If txtNomSoft.Text = "" = True Then _
+							txtNomSoft.Text = Trim(ChildWindow.Process.MainModule.FileVersionInfo.ProductName & " - " & _
+							ChildWindow.Process.MainModule.FileVersionInfo.ProductVersion)
+					End If
+				Catch ex As System.ComponentModel.Win32Exception
+				End Try
 			End If
 
 		End If
@@ -839,6 +849,8 @@ Public Class FormConfig
 			Dim key As String = ""
 			lstUserApplications.Items.Clear()
 			For Each key In Config.Sections.Keys
+				' The no-link section is kept out of the list, as in readUserApplications.
+				If key = "nolink" Then Continue For
 				Dim item As New ListViewItem(key)
 				If key = Name Then
 					item.Selected = True

@@ -26,9 +26,9 @@ Public Class Lang
         Dim obj As StreamReader = New StreamReader(Path, Encoding.Default)
         Dim tempRt As String = obj.ReadToEnd().Trim()
         obj.Close()
-        ' Splitting on carriage return leaves each later line with a leading line feed, which only
-        ' the key Trim removes.
-        Dim values() As String = tempRt.Split(ControlChars.Cr)
+        ' Lines may end with CR LF, LF or CR. The empty pieces between a CR and its LF have no colon
+        ' and are skipped.
+        Dim values() As String = tempRt.Split(ControlChars.Cr, ControlChars.Lf)
         Dim item As String = Nothing
         Dim key As String = ""
         Dim val As String = ""

@@ -22,6 +22,12 @@ Public Class ConfigTests
         Assert.Equal(2, read.Sections.Count)
         Assert.Equal("C:\Medi.exe", CType(read.Sections("Medi"), ConfigSection)("path"))
         Assert.Equal("Edit" & SEP_INFOS & "1", CType(read.Sections("Gestio"), ConfigSection)("name"))
+
+        IO.File.WriteAllText(file, "version=3" & vbLf & "[Medi]" & vbLf & "path=C:\Medi.exe" & vbLf)
+        Dim unix As New ConfigFile(file)
+        unix.Read()
+        Assert.Equal("3", unix.Fields("version"))
+        Assert.Equal("C:\Medi.exe", CType(unix.Sections("Medi"), ConfigSection)("path"))
     End Sub
 
     <Fact>

@@ -88,10 +88,31 @@ Public Class SettingsTests
             Assert.Equal({"Cabinet 2"}, Config.Sections.Keys.Cast(Of String))
             Assert.Equal("Cabinet 2", frm.lstUserApplications.Items.Cast(Of ListViewItem).Single().Text)
             Assert.Equal({"Cabinet 2"}, frm.cbSoftGestion.Items.Cast(Of ConfigSection).Skip(1).Select(Function(c) c.Name))
+
+            ' Renaming onto a name in use replaces that application.
+            frm.btAjouter.PerformClick()
+            frm.txtNomSoft.Text = "Medi"
+            frm.txtDirSoft.Text = "C:\Medi.exe"
+            frm.btEnreg.PerformClick()
+            frm.txtNomSoft.Text = "Cabinet 2"
+            frm.btEnreg.PerformClick()
+            Assert.Equal("C:\Medi.exe", Config.Sections("Cabinet 2")("path"))
+
+            frm.cbSoftGestion.SelectedIndex = 1
+            frm.btValid.PerformClick()
         End Using
         Dim read As New ConfigFile(file)
         read.Read()
         Assert.Equal({"Cabinet 2"}, read.Sections.Keys.Cast(Of String))
+
+        ' The renamed application stays the chosen one after a restart.
+        ModuleRegistry.Read()
+        Config = read
+        Using frm As New FormConfig
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal("Cabinet 2", CType(frm.cbSoftGestion.SelectedItem, ConfigSection).Name)
+        End Using
     End Sub
 
     <Fact>
@@ -103,6 +124,9 @@ Public Class SettingsTests
         Assert.Equal("http://x", l("url"))
         Assert.Equal("Speichern", l("save"))
         Assert.Equal("#cancel#", l("cancel"))
+        IO.File.WriteAllText(file, "save:Sichern" & vbLf & "cancel:Abbrechen" & vbLf)
+        Dim lineFeeds As New Lang(file)
+        Assert.Equal("Abbrechen", lineFeeds("cancel"))
 
         Dim missing As New Lang(Path.Combine(Path.GetTempPath(), "none", "absent.txt"))
         Assert.Equal("", missing.Name)
