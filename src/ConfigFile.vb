@@ -82,34 +82,34 @@ Public Class ConfigFile
         ' merges into the values already held.
         If Not File.Exists(_filename) Then Exit Sub
         Dim fs As New StreamReader(_filename, True)
-        Dim str As String = fs.ReadToEnd().Trim
+        Dim sContent As String = fs.ReadToEnd().Trim
         fs.Close()
         ' Lines may end with CR LF, LF or CR. The empty pieces between a CR and its LF are skipped.
-        Dim aStr() As String = str.Split(ChrW(13), ChrW(10))
-        Dim sTmp As String = Nothing
+        Dim aLines() As String = sContent.Split(ChrW(13), ChrW(10))
+        Dim sLine As String = Nothing
         Dim conf As ConfigSection = Nothing
         Dim sKey As String
         Dim sFieldName As String = ""
         Dim sFieldValue As String = ""
-        For Each sTmp In aStr
-            If Not (sTmp Is Nothing) Then
-                sTmp = sTmp.Trim
-                If sTmp = "" Then
-                ElseIf sTmp.StartsWith("[") AndAlso sTmp.EndsWith("]") Then
+        For Each sLine In aLines
+            If Not (sLine Is Nothing) Then
+                sLine = sLine.Trim
+                If sLine = "" Then
+                ElseIf sLine.StartsWith("[") AndAlso sLine.EndsWith("]") Then
                     ' The key is trimmed, so "[ a ]" and "[a]" share one section, and a repeated
                     ' header reopens it.
-                    sKey = sTmp.Substring(1, sTmp.Length - 2).Trim
+                    sKey = sLine.Substring(1, sLine.Length - 2).Trim
                     If _sections.ContainsKey(sKey) Then
                         conf = CType(_sections(sKey), ConfigSection)
                     Else
-                        conf = New ConfigSection(sTmp.Substring(1, sTmp.Length - 2))
+                        conf = New ConfigSection(sLine.Substring(1, sLine.Length - 2))
                         _sections.Add(sKey, conf)
                     End If
-                ElseIf sTmp.IndexOf("=") > 0 Then
+                ElseIf sLine.IndexOf("=") > 0 Then
                     sFieldName = ""
                     sFieldValue = ""
-                    sFieldName = sTmp.Substring(0, sTmp.IndexOf("=")).Trim
-                    sFieldValue = sTmp.Substring(sTmp.IndexOf("=") + 1).Trim
+                    sFieldName = sLine.Substring(0, sLine.IndexOf("=")).Trim
+                    sFieldValue = sLine.Substring(sLine.IndexOf("=") + 1).Trim
                     ' Pairs before the first header go to Fields. A repeated key keeps its last
                     ' value.
                     If conf Is Nothing Then

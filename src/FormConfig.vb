@@ -4,7 +4,7 @@ Public Class FormConfig
 
 	Private _loaded As Boolean = False
 	Private lang_linked As String = ""
-	Private _test_tilte As String = ""
+	Private _test_title As String = ""
 	Private _nolink_title As String = "No link"
 	Private _link_type As New Hashtable
 	Private _link_error As String = ""
@@ -25,7 +25,7 @@ Public Class FormConfig
 
 	Private _reading_user_apps As Boolean = False
 
-	Private Sub btValider_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btValid.Click
+	Private Sub btValid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btValid.Click
 		ModuleRegistry.AutoStart = chkAutostart.Checked
 		ModuleRegistry.TopMost = chkTopmost.Checked
 		If cbSoftGestion.SelectedItem Is Nothing Then
@@ -47,7 +47,7 @@ Public Class FormConfig
 		Me.Close()
 	End Sub
 
-	Private Sub btAnnuler_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btCancel.Click
+	Private Sub btCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btCancel.Click
 		DialogResult = System.Windows.Forms.DialogResult.Cancel
 		Close()
 	End Sub
@@ -199,7 +199,7 @@ Public Class FormConfig
 
 		'Textes
 		Dim l As Lang = Langs.Item(LanguageName.ToLower)
-		_test_tilte = l.Item("test")
+		_test_title = l.Item("test")
 		Text = l.Item("settings")
 		btCancel.Text = l.Item("cancel")
 		btValid.Text = l.Item("validate")
@@ -640,7 +640,7 @@ Public Class FormConfig
 		End If
 
 		Dim frm As New FormTest
-		frm.Text = _test_tilte
+		frm.Text = _test_title
 		frm.Label1.Text = message
 		frm.ShowDialog()
 		frm.Dispose()
@@ -766,13 +766,13 @@ Public Class FormConfig
 	Private Sub checkTest()
 
 		'Affiche le bouton Tester si au moins un champ est lié.
-		Dim paspasse As Boolean = False
-		If _config_app.Item("name") = "" = False Then paspasse = True
-		If _config_app.Item("first_name") = "" = False Then paspasse = True
-		If _config_app.Item("number") = "" = False Then paspasse = True
-		If _config_app.Item("birth_date") = "" = False Then paspasse = True
-		If _config_app.Item("ssid") = "" = False Then paspasse = True
-		btTest.Enabled = paspasse
+		Dim field_linked As Boolean = False
+		If _config_app.Item("name") = "" = False Then field_linked = True
+		If _config_app.Item("first_name") = "" = False Then field_linked = True
+		If _config_app.Item("number") = "" = False Then field_linked = True
+		If _config_app.Item("birth_date") = "" = False Then field_linked = True
+		If _config_app.Item("ssid") = "" = False Then field_linked = True
+		btTest.Enabled = field_linked
 
 	End Sub
 
@@ -806,10 +806,10 @@ Public Class FormConfig
 
 		If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
 
-			Dim config_tmp As New ConfigFile(SaveFileDialog1.FileName)
+			Dim export_file As New ConfigFile(SaveFileDialog1.FileName)
 			' Writes only the current section, as held in memory, into a new file.
-			config_tmp.Sections.Add(_config_app.Name, _config_app)
-			config_tmp.Write()
+			export_file.Sections.Add(_config_app.Name, _config_app)
+			export_file.Write()
 
 		End If
 	End Sub
@@ -823,28 +823,28 @@ Public Class FormConfig
 			Dim file As New ConfigFile(OpenFileDialog1.FileName)
 
 			file.Read()
-			Dim tmp_app As ConfigSection
-			Dim Name As String = ""
+			Dim imported_app As ConfigSection
+			Dim selected_name As String = ""
 			' Current edits are saved first, so switching to an imported section does not lose
 			' them.
 			If _config_app Is Nothing = False Then
 				SaveConfig()
-				Name = _config_app.Name
+				selected_name = _config_app.Name
 			End If
 
-			For Each tmp_app In file.Sections.Values
-				' An imported section replaces any existing one with the same Name. Name ends on
-				' the last section read.
-				If Config.Sections.ContainsKey(tmp_app.Name) Then
-					Config.Sections.Item(tmp_app.Name) = tmp_app
-					Name = tmp_app.Name
+			For Each imported_app In file.Sections.Values
+				' An imported section replaces any existing one with the same Name. selected_name
+				' ends on the last section read.
+				If Config.Sections.ContainsKey(imported_app.Name) Then
+					Config.Sections.Item(imported_app.Name) = imported_app
+					selected_name = imported_app.Name
 				Else
-					Config.Sections.Add(tmp_app.Name, tmp_app)
-					Name = tmp_app.Name
+					Config.Sections.Add(imported_app.Name, imported_app)
+					selected_name = imported_app.Name
 				End If
 			Next
 			Config.Write()
-			updateCbSoftGestions(Name)
+			updateCbSoftGestions(selected_name)
 
 			Dim key As String = ""
 			lstUserApplications.Items.Clear()
@@ -852,7 +852,7 @@ Public Class FormConfig
 				' The no-link section is kept out of the list, as in readUserApplications.
 				If key = "nolink" Then Continue For
 				Dim item As New ListViewItem(key)
-				If key = Name Then
+				If key = selected_name Then
 					item.Selected = True
 				End If
 				lstUserApplications.Items.Add(item)
@@ -872,7 +872,7 @@ Public Class FormConfig
 
 	End Sub
 
-	Private Sub btAnnuler_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnnuler.Click
+	Private Sub btAnnuler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btAnnuler.Click
 
 		If lstUserApplications.SelectedItems.Count > 0 Then
 			_config_app = CType(Config.Sections.Item(lstUserApplications.SelectedItems.Item(0).Text), ConfigSection)

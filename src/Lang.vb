@@ -20,15 +20,15 @@ Public Class Lang
         ' A missing file leaves no words and an empty Name.
         If Not System.IO.File.Exists(Path) Then Exit Sub
 
-        Dim n As FileInfo = New FileInfo(Path)
-        Name = n.Name.Substring(0, n.Name.Length - n.Extension.Length)
+        Dim info As FileInfo = New FileInfo(Path)
+        Name = info.Name.Substring(0, info.Name.Length - info.Extension.Length)
 
-        Dim obj As StreamReader = New StreamReader(Path, Encoding.Default)
-        Dim tempRt As String = obj.ReadToEnd().Trim()
-        obj.Close()
+        Dim reader As StreamReader = New StreamReader(Path, Encoding.Default)
+        Dim content As String = reader.ReadToEnd().Trim()
+        reader.Close()
         ' Lines may end with CR LF, LF or CR. The empty pieces between a CR and its LF have no colon
         ' and are skipped.
-        Dim values() As String = tempRt.Split(ControlChars.Cr, ControlChars.Lf)
+        Dim values() As String = content.Split(ControlChars.Cr, ControlChars.Lf)
         Dim item As String = Nothing
         Dim key As String = ""
         Dim val As String = ""
