@@ -85,7 +85,7 @@ Public Class ConfigFile
         Dim sContent As String = fs.ReadToEnd().Trim
         fs.Close()
         ' Lines may end with CR LF, LF or CR. The empty pieces between a CR and its LF are skipped.
-        Dim aLines() As String = sContent.Split(ChrW(13), ChrW(10))
+        Dim aLines() As String = sContent.Split(ControlChars.Cr, ControlChars.Lf)
         Dim sLine As String = Nothing
         Dim conf As ConfigSection = Nothing
         Dim sKey As String
@@ -106,8 +106,6 @@ Public Class ConfigFile
                         _sections.Add(sKey, conf)
                     End If
                 ElseIf sLine.IndexOf("=") > 0 Then
-                    sFieldName = ""
-                    sFieldValue = ""
                     sFieldName = sLine.Substring(0, sLine.IndexOf("=")).Trim
                     sFieldValue = sLine.Substring(sLine.IndexOf("=") + 1).Trim
                     ' Pairs before the first header go to Fields. A repeated key keeps its last

@@ -21,7 +21,7 @@ Public Class FormConfig
 	''' <summary>
 	''' Handle 0 means no window has been captured yet.
 	''' </summary>
-	Private _window As New ManagedWinapi.Windows.SystemWindow(CType(0, IntPtr))
+	Private _window As New ManagedWinapi.Windows.SystemWindow(IntPtr.Zero)
 
 	Private _reading_user_apps As Boolean = False
 
@@ -328,7 +328,6 @@ Public Class FormConfig
 		If SelectedKey = "" = False Then tag = SelectedKey
 		If SelectedText = "" = False Then tag = SelectedText
 
-		key = ""
 		Combo.Items.Clear()
 		Dim i As Integer = -1 'this first item is at index 0
 		Dim index As Integer = -1
@@ -508,7 +507,7 @@ Public Class FormConfig
 		If PictureBox1.Enabled = False Then Exit Sub
 		_pict_mouse_down = True
 		' Each drag starts with no captured window.
-		_window = New ManagedWinapi.Windows.SystemWindow(CType(0, IntPtr))
+		_window = New ManagedWinapi.Windows.SystemWindow(IntPtr.Zero)
 
 		PictureBox1.Cursor = System.Windows.Forms.Cursors.Cross
 
@@ -537,7 +536,7 @@ Public Class FormConfig
 					parent = parent.Parent
 				Loop
 
-				If CType(parent.HWnd, IntPtr) = Me.Handle Then Exit Sub
+				If parent.HWnd = Me.Handle Then Exit Sub
 
 				Dim textbox As System.Windows.Forms.TextBox = Nothing
 				If rdNom.Checked Then textbox = Me.txtNom
@@ -612,15 +611,15 @@ Public Class FormConfig
 		'Affiche le contenu des champs en vue du test
 		Dim message As String = ""
 		If _config_app.Item("name") = "" = False Then message = _
-			String.Concat(message, rdNom.Text, " : ", getContent(CStr(_config_app.Item("name")), CStr(_config_app.Fields.Item("process")), ""), vbCrLf)
+			String.Concat(message, rdNom.Text, " : ", getContent(_config_app.Item("name"), CStr(_config_app.Fields.Item("process")), ""), vbCrLf)
 		If _config_app.Item("first_name") = "" = False Then message = _
-			String.Concat(message, rdPrenom.Text, " : ", getContent(CStr(_config_app.Item("first_name")), "", ""), vbCrLf)
+			String.Concat(message, rdPrenom.Text, " : ", getContent(_config_app.Item("first_name"), "", ""), vbCrLf)
 		If _config_app.Item("number") = "" = False Then message = _
-			String.Concat(message, rdDossier.Text, " : ", getContent(CStr(_config_app.Item("number")), "", ""), vbCrLf)
+			String.Concat(message, rdDossier.Text, " : ", getContent(_config_app.Item("number"), "", ""), vbCrLf)
 		If _config_app.Item("birth_date") = "" = False Then message = _
-			String.Concat(message, rdNaissance.Text, " : ", getContent(CStr(_config_app.Item("birth_date")), "", ""), vbCrLf)
+			String.Concat(message, rdNaissance.Text, " : ", getContent(_config_app.Item("birth_date"), "", ""), vbCrLf)
 		If _config_app.Item("ssid") = "" = False Then message = _
-			String.Concat(message, rdSecu.Text, " : ", getContent(CStr(_config_app.Item("ssid")), "", ""), vbCrLf)
+			String.Concat(message, rdSecu.Text, " : ", getContent(_config_app.Item("ssid"), "", ""), vbCrLf)
 
 		' When a process name is known and no running process has it (case and surrounding spaces
 		' ignored), the whole message is replaced by the link error.
@@ -659,14 +658,12 @@ Public Class FormConfig
 
 		If CType(ParentWindow.HWnd, Long) > 0 Then
 			Dim i As Integer = 0
-			Dim found As Boolean = False
 			For Each child As ManagedWinapi.Windows.SystemWindow In ParentWindow.AllDescendantWindows
 				'Si la fenêtre a le même nom de classe, on indexe
 				If child.ClassName = ChildWindow.ClassName Then
 					i += 1
 					If child.HWnd = ChildWindow.HWnd Then
 						'On a trouvé l'index de la bonne fénêtre.
-						found = True
 						Exit For
 					End If
 				End If
@@ -678,14 +675,12 @@ Public Class FormConfig
 		Else
 
 			Dim i As Integer = 0
-			Dim found As Boolean = False
 			For Each child As ManagedWinapi.Windows.SystemWindow In ManagedWinapi.Windows.SystemWindow.AllToplevelWindows
 				'Si la fenêtre a le même nom de classe, on indexe
 				If child.ClassName = ChildWindow.ClassName Then
 					i += 1
 					If child.HWnd = ChildWindow.HWnd Then
 						'On a trouvé l'index de la bonne fénêtre.
-						found = True
 						Exit For
 					End If
 				End If
@@ -703,7 +698,7 @@ Public Class FormConfig
 				' The modules of an elevated process, or of one of another bitness, can't be read. The path
 				' and the software name then stay as they are.
 				Try
-					If ChildWindow.Process.MainModule Is Nothing = False Then '2010-0924+
+					If ChildWindow.Process.MainModule Is Nothing = False Then
 						If txtDirSoft.Text = "" Then txtDirSoft.Text = ChildWindow.Process.MainModule.FileName
 						If txtNomSoft.Text = "" = True Then _
 							txtNomSoft.Text = Trim(ChildWindow.Process.MainModule.FileVersionInfo.ProductName & " - " & _
